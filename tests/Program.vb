@@ -54,6 +54,13 @@ Friend Class Program
                           End Sub)
     End Sub
 
+    ' Delivers a key press to control as the message loop delivers a key-down message.
+    Public Shared Sub Press(ByVal control As Control, ByVal key As Keys)
+        Const WM_KEYDOWN As Integer = &H100
+        Dim message As Message = Message.Create(control.Handle, WM_KEYDOWN, New IntPtr(key), IntPtr.Zero)
+        GetType(Control).GetMethod("WndProc", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(control, New Object() {message})
+    End Sub
+
     Public Shared Function LogLength() As Integer
         Dim log As String = Environment.GetEnvironmentVariable("INSTRUMENT_LOG")
         Return If(File.Exists(log), File.ReadAllText(log).Length, 0)
