@@ -1,0 +1,72 @@
+Public Class LinkTests
+    Inherits FormTest
+
+    ' Picking a port is what enables CONNECT, and it checks "RS232 / USB". The designer's address
+    ' text checks ETHERNET at the start, and that radio sits in another group box than the others,
+    ' so choosing one link takes unchecking both of those.
+    Private Sub ChooseEthernet(ByVal address As String)
+        form.RS232PortBox.SelectedItem = Program.Line
+        form.EnetIPAddrBox.Text = address
+        form.RS232RadioButton.Checked = False
+    End Sub
+
+    Private Sub Choose(ByVal link As RadioButton)
+        form.RS232PortBox.SelectedItem = Program.Line
+        form.EnetRadioButton.Checked = False
+        link.Checked = True
+    End Sub
+
+    <Fact>
+    Public Sub Ethernet_command_file_and_disconnect()
+        ChooseEthernet("127.0.0.1")
+        form.ConnectButton.PerformClick()
+        Assert.Equal("Connected", form.ConnectStatusText.Text)
+        Dim offset As Integer = Program.LogLength()
+
+        Assert.StartsWith("*IDN?" & vbLf, Ask("*IDN?"))
+        ChooseFirmware("S00600004844521B", "", "S9030000FC")
+        form.SendFileButton.PerformClick()
+        Assert.Equal({"*IDN?", "S00600004844521B", "S9030000FC"}, Program.LoggedSince(offset, 3))
+
+        form.ConnectButton.PerformClick()
+        Assert.Equal("CONNECT", form.ConnectButton.Text)
+        Assert.False(form.EnetTimer.Enabled)
+    End Sub
+
+    <Fact>
+    Public Sub Ethernet_empty_address_fails()
+        ChooseEthernet("")
+        Assert.NotNull(Program.MessageOf(AddressOf form.ConnectButton.PerformClick))
+        Assert.Equal("Connection Failed", form.ConnectStatusText.Text)
+        Assert.Equal("CONNECT", form.ConnectButton.Text)
+        Assert.Equal("Not Connected", Program.MessageOf(AddressOf form.CommandSendButton.PerformClick))
+    End Sub
+
+    <Fact>
+    Public Sub Usb_command_file_and_disconnect()
+        Choose(form.RadioButtonUSB)
+        Assert.Equal(Program.Line, form.ComboBoxUSB.SelectedItem.ToString())
+        form.ConnectButton.PerformClick()
+        Assert.Equal("Connected", form.ConnectStatusText.Text)
+        Dim offset As Integer = Program.LogLength()
+
+        Ask("")
+        Assert.StartsWith("*IDN?" & vbLf, Ask("*IDN?"))
+        ChooseFirmware("S00600004844521B", "", "S9030000FC")
+        form.SendFileButton.PerformClick()
+        Assert.Equal({"*IDN?", "S00600004844521B", "S9030000FC"}, Program.LoggedSince(offset, 3))
+
+        form.ConnectButton.PerformClick()
+        Assert.Equal("CONNECT", form.ConnectButton.Text)
+    End Sub
+
+    <Fact>
+    Public Sub Gpib_connect_sets_only_the_status()
+        Choose(form.GPIBRadioButton)
+        form.ConnectButton.PerformClick()
+        Assert.Equal("Connected", form.ConnectStatusText.Text)
+        Assert.False(form.SerialPort1.IsOpen)
+        form.ConnectButton.PerformClick()
+        Assert.Equal("CONNECT", form.ConnectButton.Text)
+    End Sub
+End Class
