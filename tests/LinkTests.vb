@@ -1,19 +1,32 @@
 Public Class LinkTests
     Inherits FormTest
 
-    ' Picking a port is what enables CONNECT, and it checks "RS232 / USB". The designer's address
-    ' text checks ETHERNET at the start, and that radio sits in another group box than the others,
-    ' so choosing one link takes unchecking both of those.
+    ' Picking a port is what enables CONNECT, and it checks "RS232 / USB"; ETHERNET sits in another
+    ' group box, so choosing it takes unchecking "RS232 / USB".
     Private Sub ChooseEthernet(ByVal address As String)
         form.RS232PortBox.SelectedItem = Program.Line
         form.EnetIPAddrBox.Text = address
         form.RS232RadioButton.Checked = False
     End Sub
 
+    ' The designer's address text checks ETHERNET at the start, so choosing USB or GPIB takes
+    ' unchecking it.
     Private Sub Choose(ByVal link As RadioButton)
         form.RS232PortBox.SelectedItem = Program.Line
         form.EnetRadioButton.Checked = False
         link.Checked = True
+    End Sub
+
+    ' A command and its reply, then a firmware file with a blank line: the instrument gets each
+    ' line but the blank one, and nothing else after offset. Then DISCONNECT.
+    Private Sub Command_file_and_disconnect(ByVal offset As Integer)
+        Assert.StartsWith("*IDN?" & vbLf, Ask("*IDN?"))
+        ChooseFirmware("S00600004844521B", "", "S9030000FC")
+        form.SendFileButton.PerformClick()
+        Assert.Equal({"*IDN?", "S00600004844521B", "S9030000FC"}, Program.LoggedSince(offset, 3))
+
+        form.ConnectButton.PerformClick()
+        Assert.Equal("CONNECT", form.ConnectButton.Text)
     End Sub
 
     <Fact>
@@ -23,13 +36,7 @@ Public Class LinkTests
         Assert.Equal("Connected", form.ConnectStatusText.Text)
         Dim offset As Integer = Program.LogLength()
 
-        Assert.StartsWith("*IDN?" & vbLf, Ask("*IDN?"))
-        ChooseFirmware("S00600004844521B", "", "S9030000FC")
-        form.SendFileButton.PerformClick()
-        Assert.Equal({"*IDN?", "S00600004844521B", "S9030000FC"}, Program.LoggedSince(offset, 3))
-
-        form.ConnectButton.PerformClick()
-        Assert.Equal("CONNECT", form.ConnectButton.Text)
+        Command_file_and_disconnect(offset)
         Assert.False(form.EnetTimer.Enabled)
     End Sub
 
@@ -51,13 +58,7 @@ Public Class LinkTests
         Dim offset As Integer = Program.LogLength()
 
         Ask("")
-        Assert.StartsWith("*IDN?" & vbLf, Ask("*IDN?"))
-        ChooseFirmware("S00600004844521B", "", "S9030000FC")
-        form.SendFileButton.PerformClick()
-        Assert.Equal({"*IDN?", "S00600004844521B", "S9030000FC"}, Program.LoggedSince(offset, 3))
-
-        form.ConnectButton.PerformClick()
-        Assert.Equal("CONNECT", form.ConnectButton.Text)
+        Command_file_and_disconnect(offset)
     End Sub
 
     <Fact>
