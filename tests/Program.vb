@@ -10,6 +10,7 @@ Friend Class Program
     Inherits HA1600_Updater_2.My.MyApplication
 
     Public Const Line As String = "/dev/ttyUSB-instrument"
+    Private Shared ReadOnly Log As String = Environment.GetEnvironmentVariable("INSTRUMENT_LOG")
 
     ' The main form that the program's OnCreateMainForm names, shown.
     Public Shared Function Start() As HA1600_Updater_2.Form1
@@ -62,8 +63,7 @@ Friend Class Program
     End Sub
 
     Public Shared Function LogLength() As Integer
-        Dim log As String = Environment.GetEnvironmentVariable("INSTRUMENT_LOG")
-        Return If(File.Exists(log), File.ReadAllText(log).Length, 0)
+        Return If(File.Exists(Log), File.ReadAllText(Log).Length, 0)
     End Function
 
     ' The lines that the instrument logs after offset, once count of them came or 3 s went by.
@@ -72,7 +72,7 @@ Friend Class Program
         Dim lines() As String
         Do
             Threading.Thread.Sleep(50)
-            lines = File.ReadAllText(Environment.GetEnvironmentVariable("INSTRUMENT_LOG")).Substring(offset).Split(vbLf)
+            lines = File.ReadAllText(Log).Substring(offset).Split(vbLf)
             lines = lines.Take(lines.Length - 1).ToArray()
         Loop Until lines.Length >= count Or DateTime.Now > deadline
         Return lines
