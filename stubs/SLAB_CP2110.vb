@@ -18,6 +18,15 @@ Public Module SLAB_CP2110
         Return (Environment.GetEnvironmentVariable("CP2110_PORTS") & "").Split(New Char() {Path.PathSeparator}, StringSplitOptions.RemoveEmptyEntries)
     End Function
 
+    ' The path of bridge deviceNum, or Nothing when there is no such bridge.
+    Private Function bridge_path(ByVal deviceNum As Integer) As String
+        Dim paths() As String = bridge_paths()
+        If deviceNum < 0 Or deviceNum >= paths.Length Then
+            Return Nothing
+        End If
+        Return paths(deviceNum)
+    End Function
+
     Private Function open_port(ByVal device As IntPtr) As SerialPort
         If device = IntPtr.Zero Then
             Return Nothing
@@ -32,20 +41,20 @@ Public Module SLAB_CP2110
 
     ' Every kind of string asked for gives the bridge's device path.
     Public Function HidUart_GetString(ByVal deviceNum As Integer, ByVal vid As Integer, ByVal pid As Integer, ByVal deviceString As StringBuilder, ByVal options As Integer) As Integer
-        Dim paths() As String = bridge_paths()
-        If deviceNum < 0 Or deviceNum >= paths.Length Then
+        Dim bridge As String = bridge_path(deviceNum)
+        If bridge Is Nothing Then
             Return HID_UART_DEVICE_NOT_FOUND
         End If
-        deviceString.Clear().Append(paths(deviceNum))
+        deviceString.Clear().Append(bridge)
         Return HID_UART_SUCCESS
     End Function
 
     Public Function HidUart_Open(ByRef device As IntPtr, ByVal deviceNum As Integer, ByVal vid As Integer, ByVal pid As Integer) As Integer
-        Dim paths() As String = bridge_paths()
-        If deviceNum < 0 Or deviceNum >= paths.Length Then
+        Dim bridge As String = bridge_path(deviceNum)
+        If bridge Is Nothing Then
             Return HID_UART_DEVICE_NOT_FOUND
         End If
-        Dim port As New SerialPort(paths(deviceNum))
+        Dim port As New SerialPort(bridge)
         Try
             port.Open()
         Catch ex As Exception
