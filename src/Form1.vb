@@ -140,6 +140,8 @@ Public Class Form1
             End If
 
             encodedMessage = System.Text.Encoding.ASCII.GetBytes(CommandTextBox.Text & vbLf)
+            ' Cleared here as on the other links; EnetTimer_Tick adds the reply as it comes.
+            ResponseTextBox.Text = ""
 
             Try
                 ' ASCII encoding gives one byte per character, so the text length plus one covers
@@ -167,12 +169,12 @@ Public Class Form1
             Try
                 usb_buffer_full = False
                 While usb_buffer_full = False
-                    ' ReDim gives a fresh zeroed 10001-byte buffer on each pass. The loop stops on
-                    ' the first read that returns no bytes.
+                    ' ReDim gives a fresh 10001-byte buffer on each pass, of which only the bytes
+                    ' read are shown. The loop stops on the first read that returns no bytes.
                     ReDim usb_read_buffer(10000)
                     SLAB_CP2110.HidUart_Read(usbdevice, usb_read_buffer, 10000, usb_bytes_to_read)
                     If (usb_bytes_to_read > 0) Then
-                        ResponseTextBox.Text = ResponseTextBox.Text + System.Text.Encoding.ASCII.GetChars(usb_read_buffer) + SerialPort1.NewLine
+                        ResponseTextBox.Text = ResponseTextBox.Text + System.Text.Encoding.ASCII.GetChars(usb_read_buffer, 0, usb_bytes_to_read) + SerialPort1.NewLine
                     Else
                         usb_buffer_full = True
                     End If
@@ -246,7 +248,6 @@ Public Class Form1
             If RS232RadioButton.Checked Then
                 ' The baud rate below is the text before "baud" in the selected item, so
                 ' "115200baud" gives 115200. The list items must keep that suffix.
-                overall_status = RS232_CONNECTED_STATUS
 
                 ' Now do the COM port connect
                 SerialPort1.BaudRate = Integer.Parse(Mid(RS232BaudBox.SelectedItem, 1, InStr(RS232BaudBox.SelectedItem, "baud") - 1))
@@ -268,7 +269,15 @@ Public Class Form1
                 SerialPort1.WriteTimeout = 100
                 SerialPort1.DtrEnable = True
 
-                SerialPort1.Open()
+                Try
+                    SerialPort1.Open()
+                Catch ex As Exception
+                    MessageBox.Show(ex.Message, "Error", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+                    ConnectStatusText.Text = "Connection Failed"
+                    ConnectStatusText.ForeColor = Color.Red
+                    Exit Sub
+                End Try
+                overall_status = RS232_CONNECTED_STATUS
                 ConnectButton.Text = "DISCONNECT"
                 ConnectStatusText.Text = "Connected"
                 ConnectStatusText.ForeColor = Color.Green
@@ -342,7 +351,13 @@ Public Class Form1
 
                 ' RadioButtonUSB_CheckedChanged passes the same two ID numbers. They must match so
                 ' the combo box index names the same device.
-                SLAB_CP2110.HidUart_Open(usbdevice, ComboBoxUSB.SelectedIndex, 4292, 34869)
+                If SLAB_CP2110.HidUart_Open(usbdevice, ComboBoxUSB.SelectedIndex, 4292, 34869) <> 0 Then
+                    overall_status = NOT_CONNECTED_STATUS
+                    ConnectButton.Text = "CONNECT"
+                    ConnectStatusText.Text = "Connection Failed"
+                    ConnectStatusText.ForeColor = Color.Red
+                    Exit Sub
+                End If
 
                 SLAB_CP2110.HidUart_SetUartConfig(usbdevice, 115200, 3, 0, 0, 1)
 
@@ -395,8 +410,18 @@ Public Class Form1
             Exit Sub
         End If
 
+        If overall_status = NOT_CONNECTED_STATUS Then
+            MessageBox.Show("Not Connected", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
+            Exit Sub
+        End If
+
         ' The bar's Maximum is the file length in bytes.
-        file_reader = My.Computer.FileSystem.OpenTextFileReader(SendFileNameBox.Text)
+        Try
+            file_reader = My.Computer.FileSystem.OpenTextFileReader(SendFileNameBox.Text)
+        Catch ex As Exception
+            MessageBox.Show(ex.Message, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
+            Exit Sub
+        End Try
         SendFileBar.Minimum = 0
         SendFileBar.Maximum = My.Computer.FileSystem.GetFileInfo(SendFileNameBox.Text).Length
         SendFileBar.Value = 0
@@ -429,8 +454,9 @@ Public Class Form1
                         End If
 
                         ' Adds the line's characters plus one for its line end, so a 10-character
-                        ' line moves the bar by 11. Maximum is counted in file bytes.
-                        SendFileBar.Value += next_line_length + 1
+                        ' line moves the bar by 11, up to Maximum, the file's bytes: a last line
+                        ' with no line end counts one more than the file holds.
+                        SendFileBar.Value = Math.Min(SendFileBar.Value + next_line_length + 1, SendFileBar.Maximum)
                     End If
                 End While
             End If
@@ -458,9 +484,9 @@ Public Class Form1
         ' Available is a byte count, and any non-zero count reads as True.
         If (overall_status = ENET_CONNECTED_STATUS) And enet_socket.Client.Available Then
             Dim RecBytes(5000) As Byte
-            enet_socket.Client.Receive(RecBytes)
-            ' Each received chunk replaces the box contents rather than adding to them.
-            ResponseTextBox.Text = System.Text.Encoding.ASCII.GetChars(RecBytes)
+            Dim received As Integer = enet_socket.Client.Receive(RecBytes)
+            ' Each received chunk is added to the box, so a reply in several chunks is kept whole.
+            ResponseTextBox.Text = ResponseTextBox.Text + System.Text.Encoding.ASCII.GetChars(RecBytes, 0, received)
         End If
     End Sub
 

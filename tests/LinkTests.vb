@@ -17,13 +17,17 @@ Public Class LinkTests
         link.Checked = True
     End Sub
 
-    ' A command and its reply, then a firmware file with a blank line: the instrument gets each
-    ' line but the blank one, and nothing else after offset. Then DISCONNECT.
+    ' A command and its reply, then a firmware file with a blank line and one whose last line has no
+    ' line end: the instrument gets each line but the blank one, and nothing else after offset.
+    ' Then DISCONNECT.
     Private Sub Command_file_and_disconnect(ByVal offset As Integer)
         Assert.StartsWith("*IDN?" & vbLf, Ask("*IDN?"))
-        ChooseFirmware("S00600004844521B", "", "S9030000FC")
+        ChooseFirmware("S00600004844521B", "", "S9030000FC", "")
         form.SendFileButton.PerformClick()
-        Assert.Equal({"*IDN?", "S00600004844521B", "S9030000FC"}, Program.LoggedSince(offset, 3))
+        ChooseFirmware("S00600004844521B", "S9030000FC")
+        Assert.Null(Program.MessageOf(AddressOf form.SendFileButton.PerformClick))
+        Assert.Equal("Connected", form.ConnectStatusText.Text)
+        Assert.Equal({"*IDN?", "S00600004844521B", "S9030000FC", "S00600004844521B", "S9030000FC"}, Program.LoggedSince(offset, 5))
 
         form.ConnectButton.PerformClick()
         Assert.Equal("CONNECT", form.ConnectButton.Text)
@@ -34,6 +38,9 @@ Public Class LinkTests
         ChooseEthernet("127.0.0.1")
         form.ConnectButton.PerformClick()
         Assert.Equal("Connected", form.ConnectStatusText.Text)
+        ' A reply longer than one read of the socket takes.
+        Dim reply As String = String.Concat(Enumerable.Repeat("A ", 2600)) & "?"
+        Assert.Equal(reply & vbLf, Ask(reply))
         Dim offset As Integer = Program.LogLength()
 
         Command_file_and_disconnect(offset)
@@ -59,6 +66,21 @@ Public Class LinkTests
 
         Ask("")
         Command_file_and_disconnect(offset)
+    End Sub
+
+    <Fact>
+    Public Sub Usb_with_no_bridge_fails()
+        Dim bridges As String = Environment.GetEnvironmentVariable("CP2110_PORTS")
+        Try
+            Environment.SetEnvironmentVariable("CP2110_PORTS", "")
+            Choose(form.RadioButtonUSB)
+            form.ConnectButton.PerformClick()
+            Assert.Equal("Connection Failed", form.ConnectStatusText.Text)
+            Assert.Equal("CONNECT", form.ConnectButton.Text)
+            Assert.Equal("Not Connected", Program.MessageOf(AddressOf form.CommandSendButton.PerformClick))
+        Finally
+            Environment.SetEnvironmentVariable("CP2110_PORTS", bridges)
+        End Try
     End Sub
 
     <Fact>

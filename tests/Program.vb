@@ -85,20 +85,21 @@ Public MustInherit Class FormTest
 
     Friend form As HA1600_Updater_2.Form1 = Program.Start()
 
-    ' A firmware file of these lines, chosen through the "..." dialog.
+    ' A firmware file of these lines joined by line ends, chosen through the "..." dialog. A last
+    ' line "" ends the file with a line end.
     Protected Function ChooseFirmware(ByVal ParamArray lines() As String) As String
         Dim name As String = Path.Combine(Path.GetTempPath(), Guid.NewGuid().ToString() & ".s")
-        File.WriteAllText(name, String.Join(vbLf, lines) & vbLf)
+        File.WriteAllText(name, String.Join(vbLf, lines))
         Program.ChooseFile(form.OpenFileDialogSend, name, AddressOf form.SendFileNameButton.PerformClick)
         Return name
     End Function
 
-    ' Sends command with SEND and gives the response box once it holds text or 2 s went by.
+    ' Sends command with SEND and gives the response box once it ends a line or 2 s went by.
     Protected Function Ask(ByVal command As String) As String
-        Dim deadline As DateTime = DateTime.Now.AddSeconds(2)
         form.CommandTextBox.Text = command
         form.CommandSendButton.PerformClick()
-        While form.ResponseTextBox.Text = "" And DateTime.Now < deadline
+        Dim deadline As DateTime = DateTime.Now.AddSeconds(2)
+        While Not form.ResponseTextBox.Text.EndsWith(vbLf) And DateTime.Now < deadline
             Application.DoEvents()
         End While
         Return form.ResponseTextBox.Text

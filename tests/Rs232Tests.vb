@@ -27,6 +27,13 @@ Public Class Rs232Tests
 
     <Fact>
     Public Sub Connect_disconnect_and_a_changed_setting()
+        Const unplugged As String = "/dev/ttyUSB-unplugged"
+        form.RS232PortBox.Items.Add(unplugged)
+        form.RS232PortBox.SelectedItem = unplugged
+        Assert.NotNull(Program.MessageOf(AddressOf form.ConnectButton.PerformClick))
+        Assert.Equal("Connection Failed", form.ConnectStatusText.Text)
+        Assert.Equal("CONNECT", form.ConnectButton.Text)
+
         Connect()
         Assert.Equal("DISCONNECT", form.ConnectButton.Text)
         Assert.Equal("Connected", form.ConnectStatusText.Text)
@@ -75,8 +82,12 @@ Public Class Rs232Tests
     Public Sub Send_a_firmware_file()
         Dim lines() As String = {"S00600004844521B", "S1130000285F245F2212226A000424290008237C2A", "S9030000FC"}
         Dim statuses As New List(Of String)
+        ChooseFirmware(lines.Append("").ToArray())
+        Assert.Equal("Not Connected", Program.MessageOf(AddressOf form.SendFileButton.PerformClick))
         Connect()
-        ChooseFirmware(lines)
+        form.SendFileNameBox.Text &= ".missing"
+        Assert.NotNull(Program.MessageOf(AddressOf form.SendFileButton.PerformClick))
+        form.SendFileNameBox.Text = form.SendFileNameBox.Text.Replace(".missing", "")
         AddHandler form.ConnectStatusText.TextChanged, Sub() statuses.Add(form.ConnectStatusText.Text)
         Dim offset As Integer = Program.LogLength()
 
