@@ -344,20 +344,17 @@ Public Class Form1
                 End Try
                 Cursor.Current = currCursor
             ElseIf RadioButtonUSB.Checked Then
-                overall_status = USB_CONNECTED_STATUS
-                ConnectButton.Text = "DISCONNECT"
-                ConnectStatusText.Text = "Connected"
-                ConnectStatusText.ForeColor = Color.Green
-
                 ' RadioButtonUSB_CheckedChanged passes the same two ID numbers. They must match so
                 ' the combo box index names the same device.
                 If SLAB_CP2110.HidUart_Open(usbdevice, ComboBoxUSB.SelectedIndex, 4292, 34869) <> 0 Then
-                    overall_status = NOT_CONNECTED_STATUS
-                    ConnectButton.Text = "CONNECT"
                     ConnectStatusText.Text = "Connection Failed"
                     ConnectStatusText.ForeColor = Color.Red
                     Exit Sub
                 End If
+                overall_status = USB_CONNECTED_STATUS
+                ConnectButton.Text = "DISCONNECT"
+                ConnectStatusText.Text = "Connected"
+                ConnectStatusText.ForeColor = Color.Green
 
                 SLAB_CP2110.HidUart_SetUartConfig(usbdevice, 115200, 3, 0, 0, 1)
 
