@@ -82,12 +82,12 @@ Public Class Rs232Tests
     Public Sub Send_a_firmware_file()
         Dim lines() As String = {"S00600004844521B", "S1130000285F245F2212226A000424290008237C2A", "S9030000FC"}
         Dim statuses As New List(Of String)
-        ChooseFirmware(lines.Append("").ToArray())
+        Dim name As String = ChooseFirmware(lines.Append("").ToArray())
         Assert.Equal("Not Connected", Program.MessageOf(AddressOf form.SendFileButton.PerformClick))
         Connect()
-        form.SendFileNameBox.Text &= ".missing"
+        form.SendFileNameBox.Text = name & ".missing"
         Assert.NotNull(Program.MessageOf(AddressOf form.SendFileButton.PerformClick))
-        form.SendFileNameBox.Text = form.SendFileNameBox.Text.Replace(".missing", "")
+        form.SendFileNameBox.Text = name
         AddHandler form.ConnectStatusText.TextChanged, Sub() statuses.Add(form.ConnectStatusText.Text)
         Dim offset As Integer = Program.LogLength()
 
