@@ -490,20 +490,20 @@ Public Class Form1
     Private Sub RadioButtonUSB_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles RadioButtonUSB.CheckedChanged
         ComboBoxUSB.Items.Clear()
 
-        Dim yy_num_devices As Integer
-        Dim dealer_number As Integer
+        Dim num_devices As Integer
+        Dim device_number As Integer
         Dim devStr As System.Text.StringBuilder
 
         ' Detect number of target devices connected to USB
-        SLAB_CP2110.HidUart_GetNumDevices(yy_num_devices, 4292, 34869)
+        SLAB_CP2110.HidUart_GetNumDevices(num_devices, 4292, 34869)
 
         ' A default is chosen only when a device is found. Otherwise the list stays empty with no
         ' selection.
-        If yy_num_devices > 0 Then
+        If num_devices > 0 Then
             ' Add connected devices to list box, hardwire to make sure find CP atm
-            For dealer_number = 1 To yy_num_devices
+            For device_number = 1 To num_devices
                 devStr = New System.Text.StringBuilder(300)
-                SLAB_CP2110.HidUart_GetString(dealer_number - 1, 4292, 34869, devStr, 4)
+                SLAB_CP2110.HidUart_GetString(device_number - 1, 4292, 34869, devStr, 4)
                 ComboBoxUSB.Items.Add(devStr)
             Next
 
