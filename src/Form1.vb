@@ -104,8 +104,8 @@ Public Class Form1
         Dim bytes_to_send As Integer
         Dim encodedMessage() As Byte
         Dim usb_read_buffer() As Byte
-        Dim usb_bytes_to_read As Integer
-        Dim usb_buffer_full As Boolean
+        Dim usb_bytes_read As Integer
+        Dim usb_read_empty As Boolean
 
         If overall_status = NOT_CONNECTED_STATUS Then
             MessageBox.Show("Not Connected", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
@@ -167,16 +167,16 @@ Public Class Form1
             ResponseTextBox.Text = ""
             send_usb_line(CommandTextBox.Text)
             Try
-                usb_buffer_full = False
-                While usb_buffer_full = False
+                usb_read_empty = False
+                While usb_read_empty = False
                     ' ReDim gives a fresh 10001-byte buffer on each pass, of which only the bytes
                     ' read are shown. The loop stops on the first read that returns no bytes.
                     ReDim usb_read_buffer(10000)
-                    SLAB_CP2110.HidUart_Read(usbdevice, usb_read_buffer, 10000, usb_bytes_to_read)
-                    If (usb_bytes_to_read > 0) Then
-                        ResponseTextBox.Text = ResponseTextBox.Text + System.Text.Encoding.ASCII.GetChars(usb_read_buffer, 0, usb_bytes_to_read) + SerialPort1.NewLine
+                    SLAB_CP2110.HidUart_Read(usbdevice, usb_read_buffer, 10000, usb_bytes_read)
+                    If (usb_bytes_read > 0) Then
+                        ResponseTextBox.Text = ResponseTextBox.Text + System.Text.Encoding.ASCII.GetChars(usb_read_buffer, 0, usb_bytes_read) + SerialPort1.NewLine
                     Else
-                        usb_buffer_full = True
+                        usb_read_empty = True
                     End If
                 End While
 
