@@ -50,7 +50,6 @@ Public Class Form1
 
     Private Sub send_rs232_line(ByVal cmd_string As String)
         Dim j As Integer
-        Dim line_delay As Integer
         Dim c As Char
 
         Try
@@ -59,7 +58,6 @@ Public Class Form1
                 ' end.
                 SerialPort1.WriteLine(cmd_string)
             Else
-                line_delay = 16
                 ' Paced mode writes one character per call and drops control characters such as
                 ' CR. It then ends the line with a single LF byte rather than NewLine.
                 For j = 0 To cmd_string.Length - 1
