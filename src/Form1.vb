@@ -80,11 +80,9 @@ Public Class Form1
     Private Sub send_usb_line(ByVal cmd_string As String)
         Dim encodedMessage() As Byte
         Dim bytesSent As Integer
-        Dim total_length As Integer
 
-        total_length = cmd_string.Length
         ' An empty command sends nothing here, not even the line end.
-        If total_length = 0 Then
+        If cmd_string.Length = 0 Then
             Exit Sub
         End If
 
